@@ -1,9 +1,9 @@
 Imports System.Windows.Forms
-Module TSafe
-	Public Sub Raise(ByVal [event] As [Delegate], ByVal data As Object())
+Public Module TSafe
+	Public Sub Raise(ByVal [event] As [Delegate], ByVal ParamArray data As Object())
 		If [event] IsNot Nothing Then
 			For Each e As [Delegate] In [event].GetInvocationList()
-				Dim s As ComponentModel.ISynchronizeInvoke = TryCast(e.Target, ComponentModel.ISynchronizeInvoke)
+				Dim s As System.ComponentModel.ISynchronizeInvoke = TryCast(e.Target, System.ComponentModel.ISynchronizeInvoke)
 				' Handlers on controls needing a thread switch are posted asynchronously; all
 				' others run synchronously on the raising thread.
 				If s IsNot Nothing AndAlso s.InvokeRequired Then	s.BeginInvoke(e, data) Else e.DynamicInvoke(data)
