@@ -285,7 +285,7 @@ Public Class Form1
 
             ' The credit is shown only when the first SIM option byte is above zero.
             Synoptic1.Set_Credit(PanelSimOptions1.GET_SIM_OPTIONS()(0) > 0, s.Credit)
-            Synoptic1.cops = Butler.[operator]
+            Synoptic1.set_cops(Butler.get_operator())
 
             s = Nothing
 
