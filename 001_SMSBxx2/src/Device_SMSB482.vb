@@ -160,7 +160,6 @@ Public Class Device_SMSB482
                         If w32Port.IsBusy = False Then
                             Try
                                 Thread.Sleep(1000)
-                                SerialPort.DiscardNull = False
                                 SerialPort.Open()
                                 SerialPort.ReadTimeout = 5000
                                 SerialPort.WriteTimeout = 5000
