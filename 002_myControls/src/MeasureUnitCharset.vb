@@ -11,6 +11,9 @@ Public Class MeasureUnitCharset
         Return charset.GetString(codes.Where(Function(c) c <> 0).ToArray())
     End Function
 
+    ''' <summary>
+    ''' Callers hold the converter in Using; it keeps no resource to release.
+    ''' </summary>
     Public Sub Dispose() Implements IDisposable.Dispose
     End Sub
 
