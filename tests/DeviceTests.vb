@@ -102,8 +102,8 @@ Public Class DeviceTests
         Assert.True(fx.NextStatus())
         Dim s As Device_SMSB482.SystemStatusClass = fx.Device.SystemStatus
         Assert.Equal(Device_SMSB482.Models.SMSB482, fx.Device.DeviceModel)
-        ' The synoptic shows the year in two digits.
-        Assert.Equal("17-05-31 10:20", s.DateTime.ToString("dd-MM-yy HH:mm", Globalization.CultureInfo.InvariantCulture))
+        ' The module sends the year less 2000; the synoptic shows the weekday of the date.
+        Assert.Equal("Sat 17-05-2031 10:20", s.DateTime.ToString("ddd dd-MM-yyyy HH:mm", Globalization.CultureInfo.InvariantCulture))
         Assert.Equal(CByte(&HA0), s.DigitalInputsStatus)
         Assert.Equal(CByte(&H5), s.RelaysStatus)
         Assert.Equal(CShort(-1234), s.Ch1_value)
@@ -225,6 +225,24 @@ Public Class DeviceConnectionTests
             Dim before As Integer = disconnects
             smsb.Dispose()
             Assert.True(ConnectedDevice.Until(Function() disconnects > before, 10))
+        Finally
+            device.Close()
+            smsb.Dispose()
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub DisposedItStopsLookingForTheModule()
+        Dim smsb As New Stubs.SmsModule(Stubs.SmsModel.SMSB482)
+        Dim device As New Device_SMSB482
+        Dim connects As Integer
+        AddHandler device.Connected, Sub(sender, e) connects += 1
+        device.Start()
+        Try
+            Assert.True(ConnectedDevice.Until(Function() connects = 1, 15))
+            device.Dispose()
+            ' A search still running would open the module again within about 5 s.
+            Assert.False(ConnectedDevice.Until(Function() connects > 1, 8))
         Finally
             device.Close()
             smsb.Dispose()

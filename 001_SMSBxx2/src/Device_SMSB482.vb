@@ -34,6 +34,7 @@ Public Class Device_SMSB482
     Private stimer As New System.Diagnostics.Stopwatch
     Private calch1flag As Boolean
     Private calch2flag As Boolean
+    Private ReadOnly PortLock As New Object
     Public Property WriteBuffer As eeprom
     Public Property ReadBuffer As eeprom
 
@@ -184,9 +185,11 @@ Public Class Device_SMSB482
                     End If
                 Else
                     Thread.Sleep(250)
-                    If Not LoopTask() Then
-                        ResetSerialPort()
-                    End If
+                    SyncLock PortLock
+                        If Not LoopTask() Then
+                            ResetSerialPort()
+                        End If
+                    End SyncLock
                 End If
             Catch ex As Exception
                 ResetSerialPort()
@@ -457,8 +460,8 @@ Public Class Device_SMSB482
     End Function
 
     ''' <summary>
-    ''' Command 20 returns 32768 bytes, which are split into 512 pages of 64. Failures are swallowed
-    ''' here without dropping the port.
+    ''' Command 20 returns 32768 bytes, which are split into 512 pages of 64. A failure drops the
+    ''' port, as the other reads do, so the search loop connects again.
     ''' </summary>
     Private Function ReadFullEeprom() As Boolean
         Try
@@ -484,7 +487,7 @@ Public Class Device_SMSB482
 
             Return True
         Catch ex As Exception
-
+            ResetSerialPort()
         End Try
         Return False
     End Function
@@ -607,14 +610,16 @@ Reset:
     End Function
 
     ''' <summary>
-    ''' Unlike the flag-driven requests, this writes on the caller's thread at once, not from
-    ''' LoopTask.
+    ''' Unlike the flag-driven requests, this writes on the caller's thread, not from LoopTask; it
+    ''' waits for a LoopTask pass under way to end.
     ''' </summary>
     Public Function WriteP1_usb() As Boolean
         Try
             Dim item(63) As Byte
             item(0) = 23
-            SerialPort.Write(item, 0, 1)
+            SyncLock PortLock
+                SerialPort.Write(item, 0, 1)
+            End SyncLock
             Return True
         Catch ex As Exception
 
@@ -626,7 +631,9 @@ Reset:
         Try
             Dim item(63) As Byte
             item(0) = 24
-            SerialPort.Write(item, 0, 1)
+            SyncLock PortLock
+                SerialPort.Write(item, 0, 1)
+            End SyncLock
             Return True
         Catch ex As Exception
 
@@ -814,11 +821,12 @@ Reset:
     ''' inheriting from this class.
     ''' </summary>
     Protected Overridable Sub Dispose(ByVal disposing As Boolean)
-        ' Only the port is disposed here; the search thread and timer keep running unless Close is
-        ' called.
+        ' Close ends the search thread and drops the port, and the status timer is released.
         If Not disposedValue Then
             If disposing Then
                 ' Dispose of other managed resources here
+                Close()
+                time_showdata.Dispose()
                 If SerialPort IsNot Nothing Then SerialPort.Dispose()
             End If
 
@@ -906,10 +914,10 @@ Reset:
 
             DateTime = New DateTime
             Try
-                ' Bytes 0 to 2 are year, month and day, and bytes 4 to 6 are hour, minute and
-                ' second. Byte 3 is the weekday, matching the clock write layout. Invalid values
-                ' leave DateTime at its default.
-                DateTime = New DateTime(data(0), data(1), data(2), data(4), data(5), data(6))
+                ' Bytes 0 to 2 are year minus 2000, month and day, and bytes 4 to 6 are hour, minute
+                ' and second. Byte 3 is the weekday, matching the clock write layout. Invalid
+                ' values leave DateTime at its default.
+                DateTime = New DateTime(2000 + data(0), data(1), data(2), data(4), data(5), data(6))
             Catch ex As Exception
 
             End Try
