@@ -79,6 +79,10 @@ Public Class myTabcontrol
         ' DrawImage call.
         Dim bmp As New Bitmap(Me.Width, Me.Height)
         Dim g As Graphics = Graphics.FromImage(bmp)
+        Dim borderpen As New Pen(_tabbordercolor)
+        Dim selborderpen As New Pen(_sel_item_bordercol)
+        Dim itemsbackbrush As New SolidBrush(_itemsbackcolor)
+        Dim textformat As New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center}
         Try
             ' SelectedTab is Nothing when there are no pages; the empty Catch lets painting
             ' continue with just the strip.
@@ -87,13 +91,13 @@ Public Class myTabcontrol
         End Try
         g.Clear(Color.White)
         ' The strip background is ItemSize.Height + 4 wide, e.g. 140 px for the default 136.
-        g.FillRectangle(New SolidBrush(_itemsbackcolor), New Rectangle(0, 0, ItemSize.Height + 4, Me.Height))
-        g.DrawLine(New Pen(_tabbordercolor), New Point(Me.Width - 1, 0), New Point(Me.Width - 1, Me.Height - 1))
-        g.DrawLine(New Pen(_tabbordercolor), New Point(ItemSize.Height + 1, 0), New Point(Me.Width - 1, 0))
-        g.DrawLine(New Pen(_tabbordercolor), New Point(ItemSize.Height + 3, Me.Height - 1), New Point(Me.Width - 1, Me.Height - 1))
+        g.FillRectangle(itemsbackbrush, New Rectangle(0, 0, ItemSize.Height + 4, Me.Height))
+        g.DrawLine(borderpen, New Point(Me.Width - 1, 0), New Point(Me.Width - 1, Me.Height - 1))
+        g.DrawLine(borderpen, New Point(ItemSize.Height + 1, 0), New Point(Me.Width - 1, 0))
+        g.DrawLine(borderpen, New Point(ItemSize.Height + 3, Me.Height - 1), New Point(Me.Width - 1, Me.Height - 1))
         ' Vertical divider between the strip and the page area, at x = ItemSize.Height + 3 (139 by
         ' default).
-        g.DrawLine(New Pen(_tabbordercolor), New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, 999))
+        g.DrawLine(borderpen, New Point(ItemSize.Height + 3, 0), New Point(ItemSize.Height + 3, Me.Height - 1))
 
         For i = 0 To TabCount - 1
             Dim rec As Rectangle
@@ -109,7 +113,8 @@ Public Class myTabcontrol
                 Dim lgbrush As New LinearGradientBrush(rec, Color.Black, Color.Black, SelectedItemBlendangle)
                 lgbrush.InterpolationColors = cblend
                 g.FillRectangle(lgbrush, rec)
-                g.DrawRectangle(New Pen(_sel_item_bordercol), rec)
+                lgbrush.Dispose()
+                g.DrawRectangle(selborderpen, rec)
                 ' This setting stays on the Graphics, so it also applies to everything drawn after
                 ' it, including later tabs.
                 g.SmoothingMode = SmoothingMode.HighQuality
@@ -123,7 +128,7 @@ Public Class myTabcontrol
                 ' Filled white to match the page colour set above, with its base one pixel right
                 ' of the divider.
                 g.FillPolygon(Brushes.White, points)
-                g.DrawPolygon(New Pen(_sel_item_bordercol), points)
+                g.DrawPolygon(selborderpen, points)
                 ' Any exception while drawing the icon falls back to drawing the caption alone, so
                 ' a tab never loses its text.
                 Try
@@ -133,16 +138,16 @@ Public Class myTabcontrol
                         ' With an icon, the text box moves 20 px right and the caption gets four
                         ' leading spaces to clear the icon drawn at (X + 4, Y + 10).
                         rec.X = rec.X + 20
-                        g.DrawString("    " & TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                        g.DrawString("    " & TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, textformat)
                     Else
                         ' Without an icon the caption still moves 20 px, so text lines up across
                         ' tabs with and without images.
                         rec.X = rec.X + 20
-                        g.DrawString(TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                        g.DrawString(TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, textformat)
                     End If
                 Catch ex As Exception
                     rec.X = rec.X + 20
-                    g.DrawString(TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                    g.DrawString(TabPages(i).Text, _sel_item_font, _sel_item_brush, rec, textformat)
                 End Try
 
             Else
@@ -153,27 +158,32 @@ Public Class myTabcontrol
                 Dim lgbrush As New LinearGradientBrush(rec, Color.Black, Color.Black, ItemBlendangle)
                 lgbrush.InterpolationColors = cblend
                 g.FillRectangle(lgbrush, rec)
+                lgbrush.Dispose()
                 ' Unselected tabs get only a right-edge line in the tab border colour, separating
                 ' them from the page area.
-                g.DrawLine(New Pen(_tabbordercolor), New Point(rec.Right, rec.Top), New Point(rec.Right, rec.Bottom))
+                g.DrawLine(borderpen, New Point(rec.Right, rec.Top), New Point(rec.Right, rec.Bottom))
                 Try
                     If (GetImage(i) IsNot Nothing) Then
                         g.InterpolationMode = InterpolationMode.Bicubic
                         g.DrawImage(GetImage(i), New Point(rec.Location.X + 4, rec.Location.Y + 10))
                         rec.X = rec.X + 20
-                        g.DrawString("    " & TabPages(i).Text, _item_font, _item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                        g.DrawString("    " & TabPages(i).Text, _item_font, _item_brush, rec, textformat)
                     Else
                         rec.X = rec.X + 20
-                        g.DrawString(TabPages(i).Text, _item_font, _item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                        g.DrawString(TabPages(i).Text, _item_font, _item_brush, rec, textformat)
                     End If
                 Catch ex As Exception
                     rec.X = rec.X + 20
-                    g.DrawString(TabPages(i).Text, _item_font, _item_brush, rec, New StringFormat() With {.Alignment = StringAlignment.Near, .LineAlignment = StringAlignment.Center})
+                    g.DrawString(TabPages(i).Text, _item_font, _item_brush, rec, textformat)
                 End Try
             End If
 
         Next
-        e.Graphics.DrawImage(bmp.Clone, 0, 0)
+        e.Graphics.DrawImage(bmp, 0, 0)
+        textformat.Dispose()
+        itemsbackbrush.Dispose()
+        selborderpen.Dispose()
+        borderpen.Dispose()
         g.Dispose()
         bmp.Dispose()
     End Sub
@@ -251,6 +261,7 @@ Public Class myTabcontrol
             Return _sel_item_brush.Color
         End Get
         Set(value As Color)
+            _sel_item_brush.Dispose()
             _sel_item_brush = New SolidBrush(value)
             Me.Update()
             Me.Refresh()
@@ -274,6 +285,7 @@ Public Class myTabcontrol
             Return _item_brush.Color
         End Get
         Set(value As Color)
+            _item_brush.Dispose()
             _item_brush = New SolidBrush(value)
             Me.Update()
             Me.Refresh()
