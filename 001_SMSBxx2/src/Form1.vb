@@ -203,7 +203,7 @@ Public Class Form1
             PanelloFronte.Visible = False
             ToolStrip1.Visible = True
             ImpostaModello(Modelli.SMSB482)
-        ElseIf Butler.DeviceModel = Modelli.SMSB242 Then
+        ElseIf Butler.DeviceModel = Device_SMSB482.Models.SMSB242 Then
             PanelloFronte.Visible = False
             ToolStrip1.Visible = True
             ImpostaModello(Modelli.SMSB242)
@@ -287,8 +287,6 @@ Public Class Form1
             Synoptic1.Set_Credit(PanelSimOptions1.GET_SIM_OPTIONS()(0) > 0, s.Credit)
             Synoptic1.set_cops(Butler.get_operator())
 
-            s = Nothing
-
         Catch ex As Exception
 
         End Try
@@ -327,8 +325,6 @@ Public Class Form1
     Private Function WriteIntoButler() As eeprom
 
         Dim result As New eeprom
-
-        Dim temp(63) As Byte
 
         result(1) = PanelDigitalInputs1.GET_SETTINGS
         result(2) = PanelAnalogInputs1.GET_SETTINGS
@@ -476,7 +472,7 @@ Public Class Form1
         ' The ring list is cleared first so that the 300 users read here replace the previous list
         ' instead of extending it.
         PanelRing1.CLEAR_USERS()
-        For i = 0 To 0 + 299
+        For i = 0 To 299
             PanelRing1.SET_USER(eep(61 + i))
         Next
 
@@ -637,12 +633,12 @@ Public Class Form1
         ' them. Their Enabled state still comes from frmenabled.
         If My.Computer.Keyboard.CtrlKeyDown And My.Computer.Keyboard.ShiftKeyDown Then
             'Richiamo il form di login
-            Using sipl As New LoginForm1
-                sipl.UsernameTextBox.ReadOnly = True
-                sipl.UsernameTextBox.Text = "Admin"
-                sipl.PasswordTextBox.Select()
-                If sipl.ShowDialog(Me) = DialogResult.OK Then
-                    If sipl.PasswordTextBox.Text = "1234" Then
+            Using login As New LoginForm1
+                login.UsernameTextBox.ReadOnly = True
+                login.UsernameTextBox.Text = "Admin"
+                login.PasswordTextBox.Select()
+                If login.ShowDialog(Me) = DialogResult.OK Then
+                    If login.PasswordTextBox.Text = "1234" Then
                         Console.Beep()
                         ToolStripButton5.Visible = True
                         ToolStripButton6.Visible = True
@@ -656,8 +652,8 @@ Public Class Form1
                 End If
             End Using
         Else
-            Using nVBAb As New AboutBox1
-                nVBAb.ShowDialog()
+            Using about As New AboutBox1
+                about.ShowDialog()
             End Using
         End If
     End Sub
@@ -775,7 +771,7 @@ Public Class Form1
     ''' The model links on the start panel are shown only while offline mode is checked. Toggling it
     ''' either way brings the start panel back and hides the toolstrip.
     ''' </summary>
-    Private Sub ToolStripMenuItem1_CheckedChanged(sender As Object, e As EventArgs) Handles OfflineToolStripMenuItem.CheckedChanged
+    Private Sub OfflineToolStripMenuItem_CheckedChanged(sender As Object, e As EventArgs) Handles OfflineToolStripMenuItem.CheckedChanged
         LinkLabel1.Visible = OfflineToolStripMenuItem.Checked
         LinkLabel2.Visible = OfflineToolStripMenuItem.Checked
         PanelloFronte.Visible = True
