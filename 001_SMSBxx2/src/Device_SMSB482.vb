@@ -73,7 +73,6 @@ Public Class Device_SMSB482
             Next
             If y.PNPDeviceID.Contains("04D8") AndAlso y.PNPDeviceID.Contains("006E") Then
                 'OK, porta usb, vendor id 04D8, product id 006E , micro sms b242
-                Dim mymodel As Models = Models.SMSB242
                 ' Backslashes and quotes in the device id are escaped for the WQL string literal.
                 Dim sql As String = "SELECT * FROM Win32_SerialPortConfiguration WHERE Caption = '" & Replace(Replace(y.DeviceID, "\", "\\"), "'", "\'") & "'"
                 searcher = New ManagementObjectSearcher("root\CIMV2", sql)
@@ -81,7 +80,7 @@ Public Class Device_SMSB482
                     y.IsBusy = CBool(co("IsBusy"))
                 Next
                 w32port = y
-                Model = mymodel
+                Model = Models.SMSB242
                 PortName = y.Caption
                 Return True
             End If
@@ -94,7 +93,7 @@ Public Class Device_SMSB482
                     y.IsBusy = CBool(co("IsBusy"))
                 Next
                 w32port = y
-                Model = mymodel
+                Model = Models.SMSB482
                 PortName = y.Caption
                 Return True
             End If
@@ -146,8 +145,6 @@ Public Class Device_SMSB482
                     If SearchUsbSerialPort(w32Port, model) Then
                         DeviceModel = model
                         ScriviInLog("Find port: " & w32Port.DeviceID)
-
-                        SerialPort = Nothing
 
                         ' Allocate a new SerialPort object.
                         SerialPort = New SerialPort(w32Port.DeviceID, 9600)
@@ -346,14 +343,14 @@ Public Class Device_SMSB482
             'get the operator!
             operator_timer = 0
             If SerialPort IsNot Nothing AndAlso SerialPort.IsOpen Then
-                Dim has_ASCII_LOAD_operator = False
+                Dim hasOperatorName = False
                 For Each chars In myoperator
                     If Char.IsLetterOrDigit(chars) Then
-                        has_ASCII_LOAD_operator = True
+                        hasOperatorName = True
                         Exit For
                     End If
                 Next
-                If Not has_ASCII_LOAD_operator Then
+                If Not hasOperatorName Then
                     Dim cops As String = ""
                     If ReadOperator(cops) Then
                         myoperator = cops
@@ -377,20 +374,20 @@ Public Class Device_SMSB482
     ''' </summary>
     Private Function ReadSystemStatus(ByRef value() As Byte) As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 16
+            Dim frame(63) As Byte
+            frame(0) = 16
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
+            SerialPort.Write(frame, 0, 1)
 
-            Dim item1(35) As Byte
+            Dim reply(35) As Byte
             Dim i As Integer
             For i = 0 To 34
-                item1(i) = CByte(SerialPort.ReadByte)
+                reply(i) = CByte(SerialPort.ReadByte)
             Next
-            value = item1
-            If item1(34) > 0 Then
-                Dim DebugText As String = ReadDebugString(item1(34))
+            value = reply
+            If reply(34) > 0 Then
+                Dim DebugText As String = ReadDebugString(reply(34))
                 Raise(DebugReceivedEvent, Me, New DebugEventargs(DebugText))
             End If
             Return True
@@ -410,18 +407,18 @@ Public Class Device_SMSB482
     ''' </summary>
     Private Function ReadOperator(ByRef cops As String) As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 33
+            Dim frame(63) As Byte
+            frame(0) = 33
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
+            SerialPort.Write(frame, 0, 1)
 
-            Dim item1(35) As Byte
+            Dim reply(35) As Byte
             Dim i As Integer
             For i = 0 To 19
-                item1(i) = CByte(SerialPort.ReadByte)
+                reply(i) = CByte(SerialPort.ReadByte)
             Next
-            cops = System.Text.Encoding.ASCII.GetString(item1)
+            cops = System.Text.Encoding.ASCII.GetString(reply)
             Return True
         Catch ex As Exception
             SerialPort.Close()
@@ -432,25 +429,23 @@ Public Class Device_SMSB482
     End Function
 
     ''' <summary>
-    ''' lenght must not exceed 36, the size of the receive buffer; a larger value ends in the catch
+    ''' length must not exceed 36, the size of the receive buffer; a larger value ends in the catch
     ''' and drops the port.
     ''' </summary>
-    Private Function ReadDebugString(lenght As Integer) As String
+    Private Function ReadDebugString(length As Integer) As String
         Try
-            Dim DebugText As String
-            Dim item(63) As Byte
-            item(0) = 32
+            Dim frame(63) As Byte
+            frame(0) = 32
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
+            SerialPort.Write(frame, 0, 1)
 
-            Dim item1(35) As Byte
+            Dim reply(35) As Byte
             Dim i As Integer
-            For i = 0 To lenght - 1 'dim = 35 byte per ora non saprei lo ricaviamo da qua
-                item1(i) = CByte(SerialPort.ReadByte)
+            For i = 0 To length - 1 'dim = 35 byte per ora non saprei lo ricaviamo da qua
+                reply(i) = CByte(SerialPort.ReadByte)
             Next
-            DebugText = myControls.ByteConversion.BytesToAscii(item1)
-            Return DebugText
+            Return myControls.ByteConversion.BytesToAscii(reply)
         Catch ex As Exception
             SerialPort.Close()
             SerialPort.Dispose()
@@ -465,22 +460,22 @@ Public Class Device_SMSB482
     ''' </summary>
     Private Function ReadFullEeprom() As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 20
+            Dim frame(63) As Byte
+            frame(0) = 20
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
+            SerialPort.Write(frame, 0, 1)
 
-            Dim item1(32767) As Byte
+            Dim reply(32767) As Byte
             Dim i As Integer
             For i = 0 To 32767
-                item1(i) = CByte(SerialPort.ReadByte)
+                reply(i) = CByte(SerialPort.ReadByte)
             Next
 
             ReadBuffer = New eeprom
             Dim idxN As Integer = 0
             For idxi = 0 To 32767 Step 64
-                ReadBuffer(idxN) = myControls.ByteConversion.SubBytes(item1, idxi, 64)
+                ReadBuffer(idxN) = myControls.ByteConversion.SubBytes(reply, idxi, 64)
                 idxN += 1
                 Raise(ProgressChangedEvent, Me, New ProgressEventargs(idxi, 32767, 0))
             Next
@@ -497,8 +492,6 @@ Public Class Device_SMSB482
     ''' and skips WriteApply.
     ''' </summary>
     Private Function WriteFullEeprom(Optional full As Boolean = False) As Boolean
-        Dim sw As New Stopwatch
-        sw.Start()
         For i = 1 To 6 * 60
             ' The counter is declared above the Reset label, so jumping back keeps the count
             ' instead of restarting it.
@@ -509,14 +502,12 @@ Reset:
             Else
                 count += 1
                 If count = 3 Then
-                    sw.Stop()
                     Return False
                 End If
                 GoTo Reset
             End If
             Raise(ProgressChangedEvent, Me, New ProgressEventargs(i, 360, 0))
         Next
-        sw.Stop()
         Return True
     End Function
 
@@ -529,21 +520,21 @@ Reset:
         If SerialPort Is Nothing Then Return False
         If Not SerialPort.IsOpen Then Return False
         Try
-            Dim item(63) As Byte
-            item(0) = 21
+            Dim frame(63) As Byte
+            frame(0) = 21
             Dim i As Integer
             For i = 0 To 59
-                item(i + 1) = data(i)
+                frame(i + 1) = data(i)
             Next
-            item(61) = myControls.ByteConversion.HighByte(address)
-            item(62) = myControls.ByteConversion.LowByte(address)
-            item(63) = 4
-            SerialPort.Write(item, 0, 64)
+            frame(61) = myControls.ByteConversion.HighByte(address)
+            frame(62) = myControls.ByteConversion.LowByte(address)
+            frame(63) = 4
+            SerialPort.Write(frame, 0, 64)
 
-            Dim item1(3) As Byte
+            Dim reply(3) As Byte
             ' Only the first reply byte is checked, and 1 means the page was accepted.
-            SerialPort.Read(item1, 0, 3)
-            If item1(0) = 1 Then
+            SerialPort.Read(reply, 0, 3)
+            If reply(0) = 1 Then
                 Return True
             End If
         Catch ex As Exception
@@ -560,25 +551,25 @@ Reset:
     ''' </summary>
     Private Function Writesystemclock() As Boolean
         Try
-            Dim item(63) As Byte
+            Dim frame(63) As Byte
             Dim tmpnow As DateTime = Now
-            item(0) = 17
-            item(1) = tmpnow.Year - 2000
-            item(2) = tmpnow.Month
-            item(3) = tmpnow.Day
+            frame(0) = 17
+            frame(1) = tmpnow.Year - 2000
+            frame(2) = tmpnow.Month
+            frame(3) = tmpnow.Day
             ' DayOfWeek numbers Sunday 0, and the module expects 1 for Monday through 7 for
             ' Sunday.
             If tmpnow.DayOfWeek = 0 Then
-                item(4) = 7
+                frame(4) = 7
             Else
-                item(4) = tmpnow.DayOfWeek
+                frame(4) = tmpnow.DayOfWeek
             End If
-            item(5) = tmpnow.Hour
-            item(6) = tmpnow.Minute
-            item(7) = tmpnow.Second
+            frame(5) = tmpnow.Hour
+            frame(6) = tmpnow.Minute
+            frame(7) = tmpnow.Second
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 10)
+            SerialPort.Write(frame, 0, 10)
             Return True
         Catch ex As Exception
 
@@ -615,10 +606,10 @@ Reset:
     ''' </summary>
     Public Function WriteP1_usb() As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 23
+            Dim frame(63) As Byte
+            frame(0) = 23
             SyncLock PortLock
-                SerialPort.Write(item, 0, 1)
+                SerialPort.Write(frame, 0, 1)
             End SyncLock
             Return True
         Catch ex As Exception
@@ -629,10 +620,10 @@ Reset:
 
     Public Function WriteP2_usb() As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 24
+            Dim frame(63) As Byte
+            frame(0) = 24
             SyncLock PortLock
-                SerialPort.Write(item, 0, 1)
+                SerialPort.Write(frame, 0, 1)
             End SyncLock
             Return True
         Catch ex As Exception
@@ -646,11 +637,11 @@ Reset:
     ''' </summary>
     Private Function WriteRelayToggle(id As Byte) As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 18
-            item(1) = id
-            item(2) = &H23
-            SerialPort.Write(item, 0, 3)
+            Dim frame(63) As Byte
+            frame(0) = 18
+            frame(1) = id
+            frame(2) = &H23
+            SerialPort.Write(frame, 0, 3)
             Return True
         Catch ex As Exception
 
@@ -703,9 +694,9 @@ Reset:
     ''' The factory image goes through the same write path as WriteEepromFull, including WriteApply.
     ''' </summary>
     Public Sub FactoryReset()
-        Dim item As New eeprom
-        item.bytes = My.Resources.FactoryFile
-        WriteBuffer = item
+        Dim image As New eeprom
+        image.bytes = My.Resources.FactoryFile
+        WriteBuffer = image
         writeEpromFlag = True
     End Sub
 
@@ -745,17 +736,17 @@ Reset:
     ''' </summary>
     Private Function CalibrationCH1() As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 25
+            Dim frame(63) As Byte
+            frame(0) = 25
 
             SerialPort.Close()
             SerialPort.Open()
 
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
-            Dim checksum As Integer = SerialPort.ReadByte
-            If checksum <> 0 Then
+            SerialPort.Write(frame, 0, 1)
+            Dim reply As Integer = SerialPort.ReadByte
+            If reply <> 0 Then
                 ' The message box runs on the search thread and blocks polling until it is
                 ' dismissed.
                 MsgBox("AN1 is calibrated!", MsgBoxStyle.Information, "Calibrate AN1")
@@ -769,17 +760,17 @@ Reset:
     End Function
     Private Function CalibrationCH2() As Boolean
         Try
-            Dim item(63) As Byte
-            item(0) = 26
+            Dim frame(63) As Byte
+            frame(0) = 26
 
             SerialPort.Close()
             SerialPort.Open()
 
             SerialPort.DiscardInBuffer()
             SerialPort.DiscardOutBuffer()
-            SerialPort.Write(item, 0, 1)
-            Dim checksum As Integer = SerialPort.ReadByte
-            If checksum <> 0 Then
+            SerialPort.Write(frame, 0, 1)
+            Dim reply As Integer = SerialPort.ReadByte
+            If reply <> 0 Then
                 MsgBox("AN2 is calibrated!", MsgBoxStyle.Information, "Calibrate AN2")
             End If
 
@@ -935,14 +926,10 @@ Reset:
             Ch2_precision = data(19)
 
 
-            Dim str1 As String = ""
-            Dim str2 As String = ""
             Using mu As New myControls.MeasureUnitCharset
-                str1 = mu.ConvertCharsetValuesToString(data(20), data(21), data(22), data(23), data(24), data(25))
-                str2 = mu.ConvertCharsetValuesToString(data(26), data(27), data(28), data(29), data(30), data(31))
+                Ch1_Symbol = mu.ConvertCharsetValuesToString(data(20), data(21), data(22), data(23), data(24), data(25))
+                Ch2_Symbol = mu.ConvertCharsetValuesToString(data(26), data(27), data(28), data(29), data(30), data(31))
             End Using
-            Ch1_Symbol = str1
-            Ch2_Symbol = str2
 
             Dim value As Int16
             Try
