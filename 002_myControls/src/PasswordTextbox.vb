@@ -24,12 +24,12 @@ Public Class PasswordTextbox : Inherits TextBox
 	End Sub
 	Private Sub ConfirmText()
 		' Pads on the right with zeros, so "AB" becomes "AB00".
-		Dim str() As Char = {"0"c, "0"c, "0"c, "0"c}
-		Dim str1 As Integer
-		For str1 = 0 To Me.TextLength - 1
-			str(str1) = Me.Text.Chars(str1)
+		Dim chars() As Char = {"0"c, "0"c, "0"c, "0"c}
+		Dim i As Integer
+		For i = 0 To Me.TextLength - 1
+			chars(i) = Me.Text.Chars(i)
 		Next
-		Me.Text = New String(str)
+		Me.Text = New String(chars)
 		Me.SelectAll()
 	End Sub
 End Class
